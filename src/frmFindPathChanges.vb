@@ -1,0 +1,670 @@
+Option Explicit On
+Option Infer Off
+
+Imports System.Net.Mail
+
+Public Class frmFindPathChanges
+
+    'VARIABLES
+    Private strMOdLastAddedPath As String '                                Last user added path
+    Private nMOdFileNo As Integer '                                        File Number for display in status window
+    Private lMOdArrayCount As Integer '                                    Current Number of entries in the Array arrGLObChecksums
+    Private intMOdNoOfFileEntries As Integer '                             Number of lines in the file with the CRCs
+    Private instTranslation As clsTranslation = clsTranslation.GetSingleton() 
+    Private bMOdResult As Boolean '                                        Comparisation result
+    Private bMOdCommandLineExisting As Boolean '                           Indicates, that PathCompare has been started by the Windows Task Planner
+    Private bMOdCancel As Boolean '                                        User has pressed the cancel button
+    Private arrMOdPathToBeChecked(100) As String '                         Array that holds the paths to be checked
+    Private arrMOdPathNOTtoBeChecked(100) As String '                      Array that holds the paths that are not to be checked (e.g.: \Test)
+    Private bMOdTimerTick As Boolean '                                     Time is up
+    Private instTools As clsTools = New clsTools
+
+    Public Sub New()
+
+        InitializeComponent()
+
+        AddHandler Me.Load, AddressOf frmFindPathChanges_Load
+        AddHandler cmdStart.Click, AddressOf cmdStart_Click
+
+    End Sub
+
+    Private Sub frmFindPathChanges_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+
+        If Me.WindowState <> FormWindowState.Minimized Then
+            My.Settings.reg_frmFPC_LastSize = Me.Size
+            My.Settings.reg_frmFPC_LastLocation = Me.Location
+        End If
+
+        My.Settings.reg_strEMailAccount = frmLanguage.txtEMailAccount.Text
+        My.Settings.reg_strEMailPW = frmLanguage.txtEMailPW.Text
+        My.Settings.reg_strEMailDomain = frmLanguage.txtEMailDomain.Text
+        My.Settings.reg_strEMailServer = frmLanguage.txtEMailServer.Text
+        My.Settings.reg_strEMailSender = frmLanguage.txtEMailSender.Text
+        My.Settings.reg_strPort = frmLanguage.txtPort.Text
+
+        If frmLanguage.chkEncrypted.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkEncrypted = True
+        Else
+            My.Settings.reg_chkEncrypted = False
+        End If
+
+        If frmLanguage.chkActivateEMail.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkActivateEMail = True
+        Else
+            My.Settings.reg_chkActivateEMail = False
+        End If
+
+        If frmLanguage.chkSSL.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkSSL = True
+        Else
+            My.Settings.reg_chkSSL = False
+        End If
+        
+        If frmLanguage.chkSendEMailAlways.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkSendEMailAlways = True
+        Else
+            My.Settings.reg_chkSendEMailAlways = False
+        End If
+        
+        If frmLanguage.chkHideResWind.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkHideResWind = True
+        Else
+            My.Settings.reg_chkHideResWind = False
+        End If
+
+        My.Settings.Save()
+        Application.DoEvents()
+
+    End Sub
+    Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
+
+        bMOdCancel = True
+
+        My.Settings.reg_frmFPC_LastSize = Me.Size
+        My.Settings.reg_frmFPC_LastLocation = Me.Location
+
+        My.Settings.reg_strEMailAccount = frmLanguage.txtEMailAccount.Text
+        My.Settings.reg_strEMailPW = frmLanguage.txtEMailPW.Text
+        My.Settings.reg_strEMailDomain = frmLanguage.txtEMailDomain.Text
+        My.Settings.reg_strEMailServer = frmLanguage.txtEMailServer.Text
+        My.Settings.reg_strEMailSender = frmLanguage.txtEMailSender.Text
+        My.Settings.reg_strPort = frmLanguage.txtPort.Text
+
+        If frmLanguage.chkEncrypted.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkEncrypted = True
+        Else
+            My.Settings.reg_chkEncrypted = False
+        End If
+
+        If frmLanguage.chkActivateEMail.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkActivateEMail = True
+        Else
+            My.Settings.reg_chkActivateEMail = False
+        End If
+
+        If frmLanguage.chkSSL.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkSSL = True
+        Else
+            My.Settings.reg_chkSSL = False
+        End If
+        
+        If frmLanguage.chkSendEMailAlways.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkSendEMailAlways = True
+        Else
+            My.Settings.reg_chkSendEMailAlways = False
+        End If
+        
+        If frmLanguage.chkHideResWind.CheckState = CheckState.Checked Then
+            My.Settings.reg_chkHideResWind = True
+        Else
+            My.Settings.reg_chkHideResWind = False
+        End If
+        
+        My.Settings.Save()
+        Application.DoEvents()
+        arrGLObChecksums = Nothing
+        Me.Close()
+
+    End Sub
+    Private Sub cmdAddPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddPath.Click
+
+        cmdSaveAsTemplate.Enabled = False
+
+        Dim objFolderBrowserDialog As FolderBrowserDialog = New FolderBrowserDialog
+        Dim strTempDir As String
+
+        With objFolderBrowserDialog
+            .Description = instTranslation.Lang(63)
+            .ShowNewFolderButton = False
+            .RootFolder = System.Environment.SpecialFolder.Desktop
+            If strMOdLastAddedPath <> "" Then
+                .SelectedPath = strMOdLastAddedPath
+            End If
+            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                strTempDir = instTools.RemoveLastBackslash(.SelectedPath) & "\"
+                If Strings.Right(strTempDir, 2) = "\\" Then
+                    strTempDir = Mid(strTempDir, 1, Len(strTempDir) - 1)
+                End If
+                Me.txtPathes.Text = Me.txtPathes.Text & strTempDir & vbCrLf
+                strMOdLastAddedPath = .SelectedPath
+            End If
+        End With
+
+    End Sub
+    Private Sub cmdLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLoad.Click
+
+        Dim intFile As Integer
+        Dim strChoose As String
+        Dim strTempDir As String
+        Dim strFilterFile As String
+        Dim strCRCsFile As String
+
+        cmdSaveAsTemplate.Enabled = False
+
+        Dim objOpen As New OpenFileDialog
+        With objOpen
+            .CheckFileExists = True
+            .CheckPathExists = True
+            .DefaultExt = "*.pfl"
+            .Title = instTranslation.Lang(42)
+            .InitialDirectory = Me.txtTemplatePath.Text
+            .Filter = "Path Files (*.pfl)|*.pfl"
+            If .ShowDialog = DialogResult.Cancel Then Exit Sub
+            strChoose = .FileName
+        End With
+
+        Me.txtPathes.Text = ""
+
+        strTempDir = ""
+
+        intFile = FreeFile()
+        On Error GoTo composite
+        FileOpen(intFile, strChoose, OpenMode.Input)
+        Do Until EOF(intFile)
+            Input(intFile, strTempDir)
+            If Trim(strTempDir) <> "" Then
+                Me.txtPathes.Text = Me.txtPathes.Text & strTempDir & vbCrLf
+            End If
+        Loop
+        FileClose(intFile)
+        On Error GoTo 0
+
+        My.Settings.reg_strPathCheckingFile = instTools.FileGetName(strChoose)
+        Me.txtPathCheckingFile.Text = instTools.FileGetName(strChoose)
+        strGLObTxtPathesCompare = Me.txtPathes.Text
+
+        'Clear output area when loading old compare configuration
+        Me.txtResult.Text = ""
+
+        'Display filter when loading old compare configuration
+        intFile = FreeFile()
+        strFilterFile = Me.txtTemplatePath.Text & instTools.FileGetNameWithoutExtension(Me.txtPathCheckingFile.Text) & "-Filter.txt"
+        On Error Resume Next
+        FileOpen(intFile, strFilterFile, OpenMode.Input)
+        Input(intFile, strTempDir)
+        If strTempDir <> "" Then
+            Me.txtFilter.Text = strTempDir
+        Else
+            Me.txtFilter.Text = "*.*"
+        End If
+        strTempDir = "0"
+        Input(intFile, strTempDir)
+        If strTempDir = "0" Then
+            chkCRC.CheckState = CheckState.Unchecked
+        Else
+            chkCRC.CheckState = CheckState.Checked
+        End If
+        strGLObFilterCompare = Me.txtFilter.Text
+        strGLObChkCRCcompare = strTempDir
+
+        Input(intFile, strTempDir)
+        Me.txtEmailAddr.Text = strTempDir
+        Input(intFile, strTempDir)
+        Me.txtEmailSubject.Text = strTempDir
+        strGLObtxtEmailAddrCompare = Me.txtEmailAddr.Text
+        strGLObtxtEmailSubjectCompare = Me.txtEmailSubject.Text
+        On Error GoTo 0
+        FileClose(intFile)
+
+        'Display CRC creation date and time when loading old compare configuration
+        strCRCsFile = Me.txtTemplatePath.Text & instTools.FileGetNameWithoutExtension(Me.txtPathCheckingFile.Text) & "-CRCs.txt"
+        intFile = FreeFile()
+        Me.txtTemplCreated.Text = ""
+        On Error Resume Next
+        FileOpen(intFile, strCRCsFile, OpenMode.Input)
+        Input(intFile, strTempDir)
+        Me.txtTemplCreated.Text = strTempDir
+        FileClose(intFile)
+        On Error GoTo 0
+
+        Exit Sub
+
+composite:
+
+        MsgBox(instTranslation.Lang(75), vbOKOnly)
+
+    End Sub
+    Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+
+        Dim strFile As String
+
+        Dim objSave As New SaveFileDialog
+        With objSave
+            .CheckFileExists = False
+            .CheckPathExists = True
+            .DefaultExt = "*.pfl"
+            .Title = instTranslation.Lang(40)
+            .InitialDirectory = Me.txtTemplatePath.Text
+            .FileName = Me.txtPathCheckingFile.Text
+            .Filter = "Path Files (*.pfl)|*.pfl"
+            If .ShowDialog = DialogResult.Cancel Then Exit Sub
+            strFile = .FileName
+        End With
+
+        strFile = instTools.FileAddExtensionIfNeeded(strFile, ".pfl")
+        If instTools.StoreFile(strFile, Me.txtPathes.Text, Me.txtTemplatePath.Text, Me.txtFilter.Text, Me.chkCRC.CheckState, Me.txtPathCheckingFile.Text, Me.txtTemplCreated.Text) = True Then
+            strGLObTxtPathesCompare = Me.txtPathes.Text
+        End If
+
+    End Sub
+    Private Sub cmdTemplatePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTemplatePath.Click
+
+        Dim objFolderBrowserDialog As FolderBrowserDialog = New FolderBrowserDialog
+
+        cmdSaveAsTemplate.Enabled = False
+
+        With objFolderBrowserDialog
+            .Description = instTranslation.Lang(62)
+            .ShowNewFolderButton = True
+            .RootFolder = System.Environment.SpecialFolder.Desktop
+            .SelectedPath = Me.txtTemplatePath.Text
+            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Me.txtTemplatePath.Text = .SelectedPath
+                Me.txtTemplatePath.Text = instTools.RemoveLastBackslash(Me.txtTemplatePath.Text) & "\"
+                My.Settings.reg_txtTemplatePath = Me.txtTemplatePath.Text
+                My.Settings.Save()
+            End If
+        End With
+
+    End Sub
+    Public Sub SetCaptions()
+        instTranslation.MyTranslation()
+        Me.Text = instTranslation.Lang(1)
+        Me.lblPathesToBeChecked.Text = instTranslation.Lang(2)
+        Me.lblPathCheckingFile.Text = instTranslation.Lang(3)
+        Me.cmdLoad.Text = instTranslation.Lang(4)
+        Me.cmdSave.Text = instTranslation.Lang(5)
+        Me.cmdAddPath.Text = instTranslation.Lang(6)
+        Me.lblChangesFound.Text = instTranslation.Lang(7)
+        Me.cmdOpenFoundChanges.Text = instTranslation.Lang(8)
+        Me.lblFilePath.Text = instTranslation.Lang(9)
+        Me.lblEmailAddr.Text = instTranslation.Lang(78)
+        Me.lblEmailSubject.Text = instTranslation.Lang(79)
+        Me.lblStatus.Text = instTranslation.Lang(10)
+        Me.grbProcessPriority.Text = instTranslation.Lang(11)
+        Me.optHigh.Text = instTranslation.Lang(12)
+        Me.optNormal.Text = instTranslation.Lang(13)
+        Me.optLow.Text = instTranslation.Lang(14)
+        Me.chkCreateTempl.Text = instTranslation.Lang(15)
+        Me.chkCRC.Text = instTranslation.Lang(16)
+        Me.lblCopyRight.Text = instTranslation.Lang(17)
+        Me.cmdStart.Text = instTranslation.Lang(18)
+        Me.cmdCancel.Text = instTranslation.Lang(19)
+        Me.cmdExit.Text = instTranslation.Lang(20)
+        Me.lblTemplCreated.Text = instTranslation.Lang(58)     
+        Me.cmdSaveAsTemplate.Text = instTranslation.Lang(76)
+    End Sub
+    Private Sub cmdLanguage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanguage.Click
+
+        If My.Settings.reg_strLanguage = "English" Then
+            frmLanguage.optEnglish.Checked = True
+        Else
+            frmLanguage.optDeutsch.Checked = True
+        End If
+
+        frmLanguage.ShowDialog()
+
+        If frmLanguage.optDeutsch.Checked = True Then
+            My.Settings.reg_strLanguage = "Deutsch"
+        Else
+            My.Settings.reg_strLanguage = "English"
+        End If
+
+        My.Settings.Save()
+
+        SetCaptions()
+
+      End Sub
+    Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
+
+        Try
+            If My.Settings.reg_strLanguage = "English" Then
+                Shell("write.exe " & Chr(34) & My.Application.Info.DirectoryPath & "\HelpEN.doc" & Chr(34), AppWinStyle.NormalFocus)
+            Else
+                Shell("write.exe " & Chr(34) & My.Application.Info.DirectoryPath & "\HelpDE.doc" & Chr(34), AppWinStyle.NormalFocus)
+            End If
+        Catch ex As Exception
+            MsgBox(instTranslation.Lang(70), vbOKOnly)
+        End Try
+
+    End Sub
+    Public Sub SetInvalid()
+
+        cmdLoad.Enabled = False
+        cmdSave.Enabled = False
+        cmdAddPath.Enabled = False
+        txtFilter.Enabled = False
+        cmdOpenFoundChanges.Enabled = False
+        cmdTemplatePath.Enabled = False
+        optHigh.Enabled = False
+        optNormal.Enabled = False
+        optLow.Enabled = False
+        cmdLanguage.Enabled = False
+        chkCreateTempl.Enabled = False     
+        chkCRC.Enabled = False
+        cmdStart.Enabled = False
+        txtPathes.Enabled = False
+        txtResult.Enabled = False
+
+    End Sub
+    Public Sub SetValid()
+
+        cmdLoad.Enabled = True
+        cmdSave.Enabled = True
+        cmdAddPath.Enabled = True
+        txtFilter.Enabled = True
+        cmdOpenFoundChanges.Enabled = True
+        cmdTemplatePath.Enabled = True
+        optHigh.Enabled = True
+        optNormal.Enabled = True
+        optLow.Enabled = True
+        cmdLanguage.Enabled = True
+        chkCreateTempl.Enabled = True     
+        chkCRC.Enabled = True
+        cmdStart.Enabled = True
+        txtPathes.Enabled = True
+        txtResult.Enabled = True
+      
+    End Sub
+
+    Sub ScanDirectories(ByRef p_strStartPath As String, ByRef p_intArrNOTtoBeCheckedCounter As Short)
+
+        Dim WFD As WIN32_FIND_DATA
+        Dim hFile As Integer
+        Dim strFileName As String
+        Dim strDirName As String
+        Dim i As Integer
+        Dim j As Integer
+        Dim lp As String
+        Dim strCRC As String
+        Dim bTemp As Boolean
+        Dim strPath As String
+        Dim lngFilesize As Long
+        Dim ApbFile As System.IO.FileInfo
+
+        WFD.dwFileAttributes = 0
+        strPath = p_strStartPath
+
+        If Strings.Right(strPath, 1) = "\" Then
+            strPath = Mid(strPath, 1, Len(strPath) - 1)
+        End If
+
+        hFile = FindFirstFile(strPath & "\*.*" & vbNullChar, WFD)
+        If hFile <> -1 Then
+            strFileName = instTools.TrimNull(WFD.cFileName)
+            Do
+                Application.DoEvents()
+
+                'Leave the Loop if Cancel has been clicked
+                If bMOdCancel = True Then
+                    Exit Sub
+                End If
+
+                strFileName = instTools.TrimNull(WFD.cFileName)
+
+                If My.Settings.reg_chkThumbs Then
+                    If strFileName.ToLower = "thumbs.db" Then
+                        strFileName = "."
+                    End If
+                End If
+
+                If strFileName <> "." And strFileName <> ".." Then
+                    If (WFD.dwFileAttributes And FILE_ATTRIBUTE_DIRECTORY) = 0 Then
+                        If UCase(instTools.FileGetName(strFileName)) Like UCase(instTools.FileGetName(txtFilter.Text)) Then
+                            strPath = p_strStartPath
+                            If Strings.Right(strPath, 1) = "\" Then
+                                strPath = Mid(strPath, 1, Len(strPath) - 1)
+                            End If
+                            lp = strPath & "\" & strFileName
+                            ' Check if the path is not to be compared
+                            bTemp = False
+                            For j = 1 To p_intArrNOTtoBeCheckedCounter
+                                If InStr(UCase(lp), UCase(arrMOdPathNOTtoBeChecked(j))) Then
+                                    bTemp = True
+                                End If
+                            Next
+                            If bTemp = False Then
+                                On Error Resume Next
+                                ApbFile = New IO.FileInfo(lp)
+                                lngFilesize = ApbFile.Length
+                                On Error GoTo 0
+                                Application.DoEvents()
+                                If chkCRC.CheckState And lngFilesize < 50000000 Then
+                                    'CRC Calculation for every file source anddestination - can be slow on remote systems
+                                    Application.DoEvents()
+                                    strCRC = instTools.HEX_CRC32(lp)
+                                    nMOdFileNo = nMOdFileNo + 1
+                                    If bMOdTimerTick Then
+                                        txtStatus.Text = lp & " - " & Format(nMOdFileNo, "###,###,###,##0")
+                                        bMOdTimerTick = False
+                                    End If
+                                    On Error Resume Next
+                                    lMOdArrayCount = lMOdArrayCount + 1
+                                    If (lMOdArrayCount Mod 1000) = 0 Then
+                                        ReDim Preserve arrGLObChecksums(3, UBound(arrGLObChecksums, 2) + 1000)
+                                    End If
+                                    If Err.Number = 7 Then
+                                        GoTo SwMsg
+                                    End If
+                                    On Error GoTo 0
+                                    arrGLObChecksums(1, lMOdArrayCount) = lp
+                                    arrGLObChecksums(2, lMOdArrayCount) = strCRC
+                                Else
+                                    lMOdArrayCount = lMOdArrayCount + 1
+                                    On Error Resume Next
+                                    If (lMOdArrayCount Mod 1000) = 0 Then
+                                        ReDim Preserve arrGLObChecksums(3, UBound(arrGLObChecksums, 2) + 1000)
+                                    End If
+                                    If Err.Number = 7 Then
+                                        GoTo SwMsg
+                                    End If
+                                    On Error GoTo 0
+                                    arrGLObChecksums(1, lMOdArrayCount) = lp
+                                    arrGLObChecksums(2, lMOdArrayCount) = CStr(lngFilesize)
+                                    nMOdFileNo = nMOdFileNo + 1
+                                    If bMOdTimerTick Then
+                                        txtStatus.Text = lp & " - " & Format(nMOdFileNo, "###,###,###,##0")
+                                        bMOdTimerTick = False
+                                    End If
+                                End If
+                            End If
+                        End If
+                    End If
+                   
+                    If (WFD.dwFileAttributes And FILE_ATTRIBUTE_DIRECTORY) Then
+                        strPath = p_strStartPath
+                        If Strings.Right(strPath, 1) = "\" Then
+                            strPath = Mid(strPath, 1, Len(strPath) - 1)
+                        End If
+                        strDirName = strPath & "\" & strFileName
+                        Application.DoEvents()
+
+                        ScanDirectories(strDirName, p_intArrNOTtoBeCheckedCounter)
+
+                    End If
+                End If
+            Loop While FindNextFile(hFile, WFD)
+        End If
+        i = FindClose(hFile)
+
+        Exit Sub
+
+SwMsg:
+        MsgBox(instTranslation.Lang(59), vbOKOnly)
+        bMOdCancel = True
+
+    End Sub
+    Sub CompareArrays(ByRef strActualTemplate As String)
+
+        Dim i As Integer
+        Dim intLineIfound As Integer
+
+        For i = 1 To lMOdArrayCount
+
+            Application.DoEvents() 'To get Steuerung
+
+            intLineIfound = instTools.ImaBinarySearchINT(arrGLObChecksumsRead, arrGLObChecksums(1, i), 1, intMOdNoOfFileEntries, 2)
+
+            'Comparing Entries without problems
+            'File found in arrGLObChecksumsRead and arrGLObChecksums
+            If intLineIfound <> 0 And (arrGLObChecksums(3, i) = "" Or arrGLObChecksums(3, i) = instTranslation.Lang(44)) Then
+                arrGLObChecksumsRead(3, intLineIfound) = strActualTemplate
+                If arrGLObChecksums(2, i) = arrGLObChecksumsRead(2, intLineIfound) Then
+                    arrGLObChecksums(3, i) = strActualTemplate
+                Else
+                    arrGLObChecksums(3, i) = instTranslation.Lang(44)
+                    arrGLObChecksumsRead(3, intLineIfound) = strActualTemplate
+                End If
+            End If
+
+            If bMOdCancel = True Then Exit Sub
+
+      Next
+
+    End Sub
+    Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
+
+        bMOdTimerTick = True
+
+        If picHourglass1.Visible = True Then
+            picHourglass2.Visible = True
+            picHourglass1.Visible = False
+        Else
+            picHourglass1.Visible = True
+            picHourglass2.Visible = False
+        End If
+
+    End Sub
+    Private Sub cmdOpenFoundChanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOpenFoundChanges.Click
+
+        instTools.OpenFileInNotepad(Me.txtTemplatePath.Text & instTools.FileGetNameWithoutExtension(Me.txtPathCheckingFile.Text) & "-LogFile.log")
+
+    End Sub
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+
+        bMOdCancel = True
+
+    End Sub
+    Private Sub optNormal_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optNormal.CheckedChanged
+
+        If sender.Checked Then My.Settings.reg_strPriority = "Normal"
+
+    End Sub
+    Private Sub optHigh_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optHigh.CheckedChanged
+
+        If sender.Checked Then My.Settings.reg_strPriority = "High"
+
+    End Sub
+    Private Sub optLow_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optLow.CheckedChanged
+
+        If sender.Checked Then My.Settings.reg_strPriority = "Low"
+
+    End Sub
+    Private Sub cmdSaveAsTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveAsTemplate.Click
+
+        Dim intFile As Integer
+        Dim strCRCsFile As String
+        Dim i As Integer
+
+        Timer1.Interval = 750
+        Timer1.Enabled = True
+
+        SetInvalid()
+
+        cmdSaveAsTemplate.Enabled = False
+        intFile = FreeFile()
+        Me.txtStatus.Text = instTranslation.Lang(29)
+
+        'File with Checksums
+        strCRCsFile = Me.txtTemplatePath.Text & instTools.FileGetNameWithoutExtension(Me.txtPathCheckingFile.Text) & "-CRCs.txt"
+
+        FileOpen(intFile, strCRCsFile, OpenMode.Output)
+        WriteLine(intFile, Format(Now, "d. MMM. yyyy, HH:mm"))
+        For i = 1 To lMOdArrayCount
+            WriteLine(intFile, arrGLObChecksums(1, i), arrGLObChecksums(2, i))
+            Application.DoEvents()
+        Next
+        FileClose(intFile) 'Checksums
+
+        Me.txtTemplCreated.Text = Format(Now, "d. MMM. yyyy, HH:mm")
+
+        Me.txtStatus.Text = instTranslation.Lang(77)
+
+        Timer1.Enabled = False
+        picHourglass1.Visible = True
+
+        SetValid()
+
+        arrGLObChecksums = Nothing
+
+    End Sub
+    Private Sub txtFilter_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFilter.TextChanged
+        cmdSaveAsTemplate.Enabled = False
+    End Sub
+    Private Sub txtPathes_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPathes.TextChanged
+        cmdSaveAsTemplate.Enabled = False
+    End Sub  
+    Private Sub chkCreateTempl_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCreateTempl.CheckedChanged
+        cmdSaveAsTemplate.Enabled = False
+    End Sub
+    Private Sub chkCRC_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCRC.CheckedChanged
+        cmdSaveAsTemplate.Enabled = False
+    End Sub
+    Private Sub SendEmail(ByVal p_strReport As String, ByVal p_strEMailAddr As String)
+
+        Dim strMyUsername As String
+        Dim strMyPassword As String
+        Dim strMyFrom As String
+        Dim strMySubject As String
+        Dim strMyBody As String
+
+        If Not frmLanguage.chkActivateEMail.Checked Then Exit Sub
+
+        If frmLanguage.chkEncrypted.Checked Then
+            strMyUsername = Crypto.Decrypt(frmLanguage.txtEMailAccount.Text, "YOUR_CRYPTO_KEY")
+            strMyPassword = Crypto.Decrypt(frmLanguage.txtEMailPW.Text, "YOUR_CRYPTO_KEY")
+        Else
+            strMyUsername = frmLanguage.txtEMailAccount.Text
+            strMyPassword = frmLanguage.txtEMailPW.Text
+        End If
+
+        Try
+            Dim strvMail As New System.Net.NetworkCredential(strMyUsername, strMyPassword, frmLanguage.txtEMailDomain.Text)
+            strMySubject = txtEmailSubject.Text
+            strMyFrom = frmLanguage.txtEMailSender.Text
+            strMyBody = p_strReport
+            Dim mMailMsg As New MailMessage(strMyFrom, p_strEMailAddr, strMySubject, strMyBody)
+            Dim mSmtpObj As New SmtpClient(frmLanguage.txtEMailServer.Text)
+            mSmtpObj.UseDefaultCredentials = False
+            mSmtpObj.Credentials = strvMail
+            mSmtpObj.Port = CInt(frmLanguage.txtPort.Text)
+            mSmtpObj.Timeout = 7000
+            mSmtpObj.EnableSsl = frmLanguage.chkSSL.Checked
+            mSmtpObj.Send(mMailMsg)
+        Catch Expt As Exception
+            MsgBox(instTranslation.Lang(92), vbOKOnly)
+            MessageBox.Show(Expt.Message)
+        End Try
+
+    End Sub
+End Class

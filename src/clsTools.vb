@@ -31,7 +31,7 @@ Public Class clsTools
         Dim intindex1 As Short
 
         intindex2 = InStrRev(s, ".")
-        intindex1 = InStrRev(s, "\")
+        intindex1 = Math.Max(InStrRev(s, "\"), InStrRev(s, "/"))
         If intindex2 > intindex1 Then
             Return Mid(s, intindex2)
         Else
@@ -44,7 +44,7 @@ Public Class clsTools
         If s = "" Then
             Return ""
         Else
-            Return Mid(s, InStrRev(s, "\") + 1)
+            Return Mid(s, Math.Max(InStrRev(s, "\"), InStrRev(s, "/")) + 1)
         End If
     End Function
 
@@ -54,7 +54,7 @@ Public Class clsTools
         Dim intindex1 As Short
         'Extract the name from a path string
         intindex2 = InStrRev(s, ".")
-        intindex1 = InStrRev(s, "\")
+        intindex1 = Math.Max(InStrRev(s, "\"), InStrRev(s, "/"))
         If intindex2 > intindex1 Then
             Return Mid(s, intindex1 + 1, intindex2 - intindex1 - 1)
         Else

@@ -27,6 +27,106 @@ Public Class frmFindPathChanges
         AddHandler cmdStart.Click, AddressOf cmdStart_Click
 
     End Sub
+    Private Sub frmFindPathChanges_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Dim intFile As Integer
+        Dim strDateFile As String
+        Dim strDate As String
+        Dim intDays As Integer
+
+        If My.Settings.ShouldUpgrade Then
+            My.Settings.Upgrade()
+            My.Settings.ShouldUpgrade = False
+            My.Settings.Save()
+        End If
+
+        SetCaptions()
+        Me.txtStatus.Text = instTranslation.Lang(54)
+
+        'Test license: days since the first start
+        If conGLObMakeReleaseVersion = False Then
+            strDateFile = GetSetting("FindPathChanges", "Startup", "DateFile")
+            If strDateFile = "" Then
+                strDateFile = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData, Environment.SpecialFolderOption.Create), "FindPathChanges.dat")
+                intFile = FreeFile()
+                FileOpen(intFile, strDateFile, OpenMode.Output)
+                PrintLine(intFile, instTools.KraEc(Format(Today, "yyyy-MM-dd")))
+                FileClose(intFile)
+                SaveSetting("FindPathChanges", "Startup", "DateFile", strDateFile)
+            End If
+            strDate = ""
+            intFile = FreeFile()
+            On Error Resume Next
+            FileOpen(intFile, strDateFile, OpenMode.Input)
+            strDate = instTools.KraDc(LineInput(intFile))
+            FileClose(intFile)
+            On Error GoTo 0
+            If IsDate(strDate) = False Then
+                MsgBox(instTranslation.Lang(66) & strDateFile, vbOKOnly)
+                bGLObLicenseExpired = True
+            Else
+                intDays = DateDiff(DateInterval.Day, CDate(strDate), Today)
+                If intDays > 30 Then
+                    instTools.Show30DaysWarning()
+                    bGLObLicenseExpired = True
+                ElseIf intDays > 20 Then
+                    instTools.Show20DaysWarning(intDays)
+                End If
+            End If
+            If bGLObLicenseExpired Then SetInvalid()
+        End If
+
+        Me.Size = My.Settings.reg_frmFPC_LastSize
+        Me.Location = My.Settings.reg_frmFPC_LastLocation
+        Me.txtTemplatePath.Text = My.Settings.reg_txtTemplatePath
+        Me.txtPathCheckingFile.Text = My.Settings.reg_strPathCheckingFile
+        Select Case My.Settings.reg_strPriority
+            Case "High"
+                optHigh.Checked = True
+            Case "Low"
+                optLow.Checked = True
+            Case Else
+                optNormal.Checked = True
+        End Select
+
+        frmLanguage.txtEMailAccount.Text = My.Settings.reg_strEMailAccount
+        frmLanguage.txtEMailPW.Text = My.Settings.reg_strEMailPW
+        frmLanguage.txtEMailDomain.Text = My.Settings.reg_strEMailDomain
+        frmLanguage.txtEMailServer.Text = My.Settings.reg_strEMailServer
+        frmLanguage.txtEMailSender.Text = My.Settings.reg_strEMailSender
+        frmLanguage.txtPort.Text = My.Settings.reg_strPort
+        frmLanguage.chkEncrypted.Checked = My.Settings.reg_chkEncrypted
+        frmLanguage.chkActivateEMail.Checked = My.Settings.reg_chkActivateEMail
+        frmLanguage.chkSSL.Checked = My.Settings.reg_chkSSL
+        frmLanguage.chkSendEMailAlways.Checked = My.Settings.reg_chkSendEMailAlways
+        frmLanguage.chkHideResWind.Checked = My.Settings.reg_chkHideResWind
+        If frmLanguage.chkEncrypted.Checked Then
+            frmLanguage.txtEMailAccount.BackColor = SystemColors.ScrollBar
+            frmLanguage.txtEMailAccount.Enabled = False
+            frmLanguage.txtEMailPW.BackColor = SystemColors.ScrollBar
+            frmLanguage.txtEMailPW.Enabled = False
+        End If
+
+        'Started by the Windows Task Planner with the name of a path checking file
+        If My.Application.CommandLineArgs.Count > 0 Then
+            bMOdCommandLineExisting = True
+            Me.txtPathCheckingFile.Text = My.Application.CommandLineArgs(0)
+        End If
+
+        If Not LoadPathCheckingFile(Me.txtTemplatePath.Text & Me.txtPathCheckingFile.Text) And bMOdCommandLineExisting Then
+            MsgBox(Me.txtPathCheckingFile.Text & instTranslation.Lang(21), vbOKOnly)
+            Me.Close()
+            Exit Sub
+        End If
+
+        If bMOdCommandLineExisting Then
+            cmdStart_Click(cmdStart, EventArgs.Empty)
+            If frmLanguage.chkHideResWind.Checked And frmLanguage.chkActivateEMail.Checked Then
+                Me.Close()
+            End If
+        End If
+
+    End Sub
 
     Private Sub frmFindPathChanges_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
@@ -153,11 +253,7 @@ Public Class frmFindPathChanges
     End Sub
     Private Sub cmdLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLoad.Click
 
-        Dim intFile As Integer
         Dim strChoose As String
-        Dim strTempDir As String
-        Dim strFilterFile As String
-        Dim strCRCsFile As String
 
         cmdSaveAsTemplate.Enabled = False
 
@@ -172,6 +268,18 @@ Public Class frmFindPathChanges
             If .ShowDialog = DialogResult.Cancel Then Exit Sub
             strChoose = .FileName
         End With
+
+        If Not LoadPathCheckingFile(strChoose) Then
+            MsgBox(instTranslation.Lang(75), vbOKOnly)
+        End If
+
+    End Sub
+    Private Function LoadPathCheckingFile(ByVal strChoose As String) As Boolean
+
+        Dim intFile As Integer
+        Dim strTempDir As String
+        Dim strFilterFile As String
+        Dim strCRCsFile As String
 
         Me.txtPathes.Text = ""
 
@@ -237,13 +345,11 @@ Public Class frmFindPathChanges
         FileClose(intFile)
         On Error GoTo 0
 
-        Exit Sub
+        Return True
 
 composite:
 
-        MsgBox(instTranslation.Lang(75), vbOKOnly)
-
-    End Sub
+    End Function
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
 
         Dim strFile As String
@@ -542,6 +648,189 @@ SwMsg:
       Next
 
     End Sub
+    Private Sub cmdStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Dim i As Integer
+        Dim intFile As Integer
+        Dim intNOTtoBeChecked As Short
+        Dim intToBeChecked As Integer
+        Dim strLine As String
+        Dim strCRCsFile As String
+        Dim strReport As String
+
+        If bGLObLicenseExpired Then Exit Sub
+
+        If Trim(Me.txtPathes.Text) = "" Then
+            MsgBox(instTranslation.Lang(23), vbOKOnly)
+            Exit Sub
+        End If
+        If Me.txtTemplatePath.Text = "" Then
+            MsgBox(instTranslation.Lang(24), vbOKOnly)
+            Exit Sub
+        End If
+        If Me.txtPathCheckingFile.Text = "" Then
+            MsgBox(instTranslation.Lang(25), vbOKOnly)
+            Exit Sub
+        End If
+        If instTools.FileGetName(Me.txtPathCheckingFile.Text) <> Me.txtPathCheckingFile.Text Then
+            MsgBox(instTranslation.Lang(60), vbOKOnly)
+            Exit Sub
+        End If
+
+        'Unsaved changes of the path checking file
+        If bMOdCommandLineExisting = False Then
+            AskForSaving(Me.txtPathes.Text <> strGLObTxtPathesCompare, 72, 22)
+            AskForSaving(Me.txtFilter.Text <> strGLObFilterCompare, 73, 55)
+            AskForSaving(CStr(CInt(Me.chkCRC.CheckState)) <> strGLObChkCRCcompare, 74, 71)
+            AskForSaving(Me.txtEmailAddr.Text <> strGLObtxtEmailAddrCompare, 82, 80)
+            AskForSaving(Me.txtEmailSubject.Text <> strGLObtxtEmailSubjectCompare, 83, 81)
+        End If
+
+        Select Case My.Settings.reg_strPriority
+            Case "High"
+                SetPriorityClass(GetCurrentProcess(), HIGH_PRIORITY_CLASS)
+            Case "Normal"
+                SetPriorityClass(GetCurrentProcess(), NORMAL_PRIORITY_CLASS)
+            Case "Low"
+                SetPriorityClass(GetCurrentProcess(), IDLE_PRIORITY_CLASS)
+        End Select
+
+        bMOdCancel = False
+        bMOdResult = False
+        nMOdFileNo = 0
+        lMOdArrayCount = 0
+        intMOdNoOfFileEntries = 0
+        ReDim arrGLObChecksums(3, 1000)
+        Me.txtResult.Text = ""
+        cmdSaveAsTemplate.Enabled = False
+        SetInvalid()
+        Timer1.Interval = 750
+        Timer1.Enabled = True
+
+        'Paths to be checked, and parts of paths not to be checked (e.g.: \Test)
+        For Each strLine In Me.txtPathes.Lines
+            strLine = Trim(strLine)
+            If Strings.Left(strLine, 1) = "\" And Strings.Left(strLine, 2) <> "\\" Then
+                intNOTtoBeChecked = intNOTtoBeChecked + 1
+                arrMOdPathNOTtoBeChecked(intNOTtoBeChecked) = strLine
+            ElseIf strLine <> "" Then
+                intToBeChecked = intToBeChecked + 1
+                arrMOdPathToBeChecked(intToBeChecked) = strLine
+            End If
+        Next
+        If intToBeChecked = 0 Then
+            MsgBox(instTranslation.Lang(61), vbOKOnly)
+            GoTo RunEnd
+        End If
+
+        For i = 1 To intToBeChecked
+            If Not IO.Directory.Exists(arrMOdPathToBeChecked(i)) Then
+                MsgBox(instTranslation.Lang(56) & arrMOdPathToBeChecked(i) & instTranslation.Lang(57), vbOKOnly)
+                GoTo RunEnd
+            End If
+            Me.txtStatus.Text = instTranslation.Lang(64) & arrMOdPathToBeChecked(i)
+            ScanDirectories(arrMOdPathToBeChecked(i), intNOTtoBeChecked)
+            If bMOdCancel Then GoTo RunCancelled
+        Next
+        Me.txtStatus.Text = instTranslation.Lang(67) & CStr(lMOdArrayCount)
+
+        Me.txtStatus.Text = instTranslation.Lang(103)
+        instTools.HeapSortL(1, lMOdArrayCount, arrGLObChecksums)
+
+        If chkCreateTempl.Checked Then
+            cmdSaveAsTemplate_Click(cmdSaveAsTemplate, EventArgs.Empty)
+            Me.txtStatus.Text = instTranslation.Lang(37)
+            GoTo RunEnd
+        End If
+
+        strCRCsFile = Me.txtTemplatePath.Text & instTools.FileGetNameWithoutExtension(Me.txtPathCheckingFile.Text) & "-CRCs.txt"
+        If Not instTools.FileExist(strCRCsFile) Then
+            MsgBox(instTranslation.Lang(30), vbOKOnly)
+            GoTo RunEnd
+        End If
+
+        'Read the template: the date line, then path and value pairs
+        Me.txtStatus.Text = instTranslation.Lang(68)
+        ReDim arrGLObChecksumsRead(3, 1000)
+        intFile = FreeFile()
+        FileOpen(intFile, strCRCsFile, OpenMode.Input)
+        Input(intFile, strLine)
+        Do Until EOF(intFile)
+            intMOdNoOfFileEntries = intMOdNoOfFileEntries + 1
+            If (intMOdNoOfFileEntries Mod 1000) = 0 Then
+                ReDim Preserve arrGLObChecksumsRead(3, UBound(arrGLObChecksumsRead, 2) + 1000)
+            End If
+            Input(intFile, arrGLObChecksumsRead(1, intMOdNoOfFileEntries))
+            Input(intFile, arrGLObChecksumsRead(2, intMOdNoOfFileEntries))
+        Loop
+        FileClose(intFile)
+
+        Me.txtStatus.Text = instTranslation.Lang(31)
+        Me.txtStatus.Text = instTranslation.Lang(69)
+        CompareArrays(strCRCsFile)
+        If bMOdCancel Then GoTo RunCancelled
+
+        Me.txtStatus.Text = instTranslation.Lang(104)
+        strReport = ""
+        For i = 1 To lMOdArrayCount
+            If arrGLObChecksums(3, i) = "" Then
+                strReport = strReport & arrGLObChecksums(1, i) & " - " & instTranslation.Lang(32) & vbCrLf
+            ElseIf arrGLObChecksums(3, i) = instTranslation.Lang(44) Then
+                strReport = strReport & arrGLObChecksums(1, i) & " - " & instTranslation.Lang(44) & vbCrLf
+            End If
+        Next
+        For i = 1 To intMOdNoOfFileEntries
+            If arrGLObChecksumsRead(3, i) = "" Then
+                strReport = strReport & arrGLObChecksumsRead(1, i) & instTranslation.Lang(34) & vbCrLf
+            End If
+        Next
+        bMOdResult = strReport <> ""
+        If bMOdResult = False Then
+            strReport = instTranslation.Lang(36) & vbCrLf
+        End If
+        Me.txtResult.Text = strReport
+
+        Me.txtStatus.Text = instTranslation.Lang(105)
+        intFile = FreeFile()
+        FileOpen(intFile, Me.txtTemplatePath.Text & instTools.FileGetNameWithoutExtension(Me.txtPathCheckingFile.Text) & "-LogFile.log", OpenMode.Output)
+        PrintLine(intFile, Format(Now, "d. MMM. yyyy, HH:mm"))
+        Print(intFile, strReport)
+        FileClose(intFile)
+
+        If bMOdResult Or frmLanguage.chkSendEMailAlways.Checked Then
+            For Each strLine In Split(Me.txtEmailAddr.Text, ";")
+                If strLine <> "" Then
+                    SendEmail(strReport, strLine)
+                End If
+            Next
+        End If
+
+        cmdSaveAsTemplate.Enabled = True
+        Me.txtStatus.Text = instTranslation.Lang(35)
+        GoTo RunEnd
+
+RunCancelled:
+        Me.txtStatus.Text = instTranslation.Lang(38)
+
+RunEnd:
+        Timer1.Enabled = False
+        picHourglass1.Visible = True
+        SetValid()
+
+    End Sub
+    Private Sub AskForSaving(ByVal bChanged As Boolean, ByVal intQuestion As Integer, ByVal intHint As Integer)
+
+        If bChanged = False Then Exit Sub
+
+        If MsgBox(instTranslation.Lang(intQuestion) & Me.txtPathCheckingFile.Text & "'", vbYesNo, instTranslation.Lang(46)) = vbYes Then
+            If instTools.StoreFile(Me.txtTemplatePath.Text & Me.txtPathCheckingFile.Text, Me.txtPathes.Text, Me.txtTemplatePath.Text, Me.txtFilter.Text, Me.chkCRC.CheckState, Me.txtPathCheckingFile.Text, Me.txtTemplCreated.Text) = True Then
+                strGLObTxtPathesCompare = Me.txtPathes.Text
+            End If
+        Else
+            Me.txtStatus.Text = instTranslation.Lang(intHint)
+        End If
+
+    End Sub
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 
         bMOdTimerTick = True
@@ -641,8 +930,8 @@ SwMsg:
         If Not frmLanguage.chkActivateEMail.Checked Then Exit Sub
 
         If frmLanguage.chkEncrypted.Checked Then
-            strMyUsername = Crypto.Decrypt(frmLanguage.txtEMailAccount.Text, "YOUR_CRYPTO_KEY")
-            strMyPassword = Crypto.Decrypt(frmLanguage.txtEMailPW.Text, "YOUR_CRYPTO_KEY")
+            strMyUsername = Crypto.Decrypt(frmLanguage.txtEMailAccount.Text, "ENCRYPTION_KEY_PLACEHOLDER")
+            strMyPassword = Crypto.Decrypt(frmLanguage.txtEMailPW.Text, "ENCRYPTION_KEY_PLACEHOLDER")
         Else
             strMyUsername = frmLanguage.txtEMailAccount.Text
             strMyPassword = frmLanguage.txtEMailPW.Text

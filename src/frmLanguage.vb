@@ -16,7 +16,7 @@ Public Class frmLanguage
         Me.Hide()
     End Sub
 
-    Private Sub frmLanguage_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmLanguage_Load(sender As Object, e As EventArgs) Handles MyBase.Load, MyBase.VisibleChanged
 
         lblEMailServer.Text = instTranslation.Lang(100)
         lblEMailAccount.Text = instTranslation.Lang(84)

@@ -72,6 +72,7 @@ Module modGlobalData
     Public Const IDLE_PRIORITY_CLASS As Int16 = &H40
     Public Const NORMAL_PRIORITY_CLASS As Int16 = &H20
     Public Const REALTIME_PRIORITY_CLASS As Int16 = &H100
+    Public Const FILE_ATTRIBUTE_DIRECTORY As Int32 = &H10
     ''' <summary>
     ''' Used as SizeConst above, so changing it changes the marshalled struct size and breaks the
     ''' find calls.

@@ -14,10 +14,11 @@ Friend Module Harness
     Private ReadOnly queue As New BlockingCollection(Of Action)
     Private uiThread As Thread
     Private closer As Windows.Forms.Timer
+    Private answering As Boolean
 
     ''' <summary>Texts of the message boxes shown since the last Reset.</summary>
     Public ReadOnly Messages As New List(Of String)
-    ''' <summary>What to do with each next modal dialog; without one, a dialog is answered OK.</summary>
+    ''' <summary>What to do with each next modal dialog; without one, its first or accept button is pressed.</summary>
     Public ReadOnly Answers As New Queue(Of Action(Of Form))
 
     Public Sub OnUi(ByVal body As Action)
@@ -52,21 +53,31 @@ Friend Module Harness
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
-    ''' <summary>Answers the newest open modal dialog; ticks go on inside the dialogs' own loops.</summary>
+    ''' <summary>
+    ''' Answers the newest open modal dialog. The answer is posted to the message loop, so that the
+    ''' timer ticks on while the answer opens a dialog of its own.
+    ''' </summary>
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        If answering Then Exit Sub
         Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
         If dialog Is Nothing Then Exit Sub
         Dim text As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim answer As Action(Of Form)
         If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(dialog)))
         If Answers.Count > 0 Then
-            Answers.Dequeue()(dialog)
+            answer = Answers.Dequeue()
         ElseIf TypeOf dialog Is frmLanguage Then
-            dialog.Hide()
-        ElseIf text Is Nothing AndAlso dialog.AcceptButton IsNot Nothing Then
-            CType(dialog.AcceptButton, Button).PerformClick()
+            answer = Sub(d) d.Hide()
+        ElseIf text IsNot Nothing Then
+            answer = Sub(d) CType(d.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Button()).First(Function(b) b IsNot Nothing).PerformClick()
         Else
-            dialog.DialogResult = DialogResult.OK
+            answer = Sub(d) CType(d.AcceptButton, Button).PerformClick()
         End If
+        answering = True
+        dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                 answering = False
+                                                 answer(dialog)
+                                             End Sub))
     End Sub
 
     Public Function Reply(ByVal result As DialogResult) As Action(Of Form)

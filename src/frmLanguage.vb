@@ -11,9 +11,9 @@ Public Class frmLanguage
     Dim instTranslation As clsTranslation = clsTranslation.GetSingleton()
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        ' Hide keeps the form and its control values alive so they can still be read after the
-        ' dialog closes.
-        Me.Hide()
+        ' Ending the dialog hides the form and keeps it and its control values alive so they can
+        ' still be read after the dialog closes; Mono shows a form hidden by Hide() only once more.
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub frmLanguage_Load(sender As Object, e As EventArgs) Handles MyBase.Load, MyBase.VisibleChanged

@@ -67,7 +67,7 @@ Friend Module Harness
         If Answers.Count > 0 Then
             answer = Answers.Dequeue()
         ElseIf TypeOf dialog Is frmLanguage Then
-            answer = Sub(d) d.Hide()
+            answer = Sub(d) Options.cmdOK.PerformClick()
         ElseIf text IsNot Nothing Then
             answer = Sub(d) CType(d.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Button()).First(Function(b) b IsNot Nothing).PerformClick()
         Else
@@ -131,9 +131,7 @@ Friend Module Harness
     ''' new forms, the settings read back from their file, no expired licence carried over.
     ''' </summary>
     Public Function Restart(ByVal ParamArray args() As String) As frmFindPathChanges
-        If FindPathChanges.My.MyProject.Forms.frmFindPathChanges IsNot Nothing AndAlso Program.Visible Then Program.Close()
-        FindPathChanges.My.MyProject.Forms.frmFindPathChanges = Nothing
-        FindPathChanges.My.MyProject.Forms.frmLanguage = Nothing
+        EndProgram()
         Settings.Reload()
         bGLObLicenseExpired = False
         Messages.Clear()
@@ -144,9 +142,18 @@ Friend Module Harness
         Return Program
     End Function
 
-    ''' <summary>A new template folder, saved as the program's template path.</summary>
+    ''' <summary>Ends the program as closing its window does.</summary>
+    Public Sub EndProgram()
+        If Program.Visible Then Program.Close()
+        FindPathChanges.My.MyProject.Forms.frmFindPathChanges = Nothing
+        FindPathChanges.My.MyProject.Forms.frmLanguage = Nothing
+    End Sub
+
+    ''' <summary>A new template folder, saved as the program's template path; the other settings as at first.</summary>
     Public Function UseTemplateFolder() As String
         Dim folder As String = NewFolder()
+        EndProgram()
+        Settings.Reset()
         Settings.reg_txtTemplatePath = folder & "\"
         Settings.reg_strPathCheckingFile = "PathList.pfl"
         Settings.Save()
@@ -178,3 +185,36 @@ Friend Module Harness
     End Function
 
 End Module
+
+''' <summary>The mail server of tests/mailserver.py on a free port of this machine.</summary>
+Friend Class MailServer
+    Implements IDisposable
+
+    Public ReadOnly Port As Integer
+    Private ReadOnly maildir As String = Path.Combine(NewFolder(), "mail")
+    Private ReadOnly server As Process
+
+    Public Sub New(ByVal user As String, ByVal password As String)
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Port = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+        Dim script As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "mailserver.py")
+        server = Process.Start(New ProcessStartInfo("/usr/bin/python3", String.Join(" ", {script, Port, maildir, user, password})) With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+        Assert.Equal("ready", server.StandardOutput.ReadLine())
+    End Sub
+
+    ''' <summary>The messages received, as their text.</summary>
+    Public Function Received() As String()
+        Dim folder As String = Path.Combine(maildir, "new")
+        If Not Directory.Exists(folder) Then Return {}
+        Return Directory.GetFiles(folder).Select(AddressOf File.ReadAllText).ToArray()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        server.StandardInput.Close()
+        If Not server.WaitForExit(5000) Then server.Kill()
+    End Sub
+
+End Class

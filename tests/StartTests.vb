@@ -27,7 +27,7 @@ Public Class StartTests
         Return f
     End Function
 
-    Private Shared Sub Start(ByVal f As frmFindPathChanges, ByVal template As Boolean)
+    Friend Shared Sub Start(ByVal f As frmFindPathChanges, ByVal template As Boolean)
         f.chkCreateTempl.Checked = template
         f.cmdStart.PerformClick()
     End Sub

@@ -160,4 +160,36 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TheCommandLineRunMailsTheReportWithoutAWindow()
+        OnUi(Sub()
+                 Using server As New MailServer("checker", "secret")
+                     Dim folder As String = UseTemplateFolder()
+                     Dim f As frmFindPathChanges = Restart()
+                     f.txtEmailAddr.Text = "admin@example.com"
+                     Dim one As String = Nothing
+                     CheckedFolders(f, one, Nothing)
+                     Answers.Enqueue(Sub(d)
+                                         OptionsTests.TypeMailSettings(server)
+                                         Options.chkHideResWind.Checked = True
+                                         Options.cmdOK.PerformClick()
+                                     End Sub)
+                     f.cmdLanguage.PerformClick()
+                     Start(f, True)
+                     f.cmdExit.PerformClick()
+                     File.WriteAllText(Path.Combine(one, "new.txt"), "november")
+
+                     f = Restart("PathList.pfl")
+                     Assert.False(f.Visible)
+                     Assert.Empty(Messages)
+                     Assert.Contains(one & "\new.txt - " & lang.Lang(32), server.Received().Single())
+                     Assert.Contains(one & "\new.txt - " & lang.Lang(32), File.ReadAllText(Path.Combine(folder, "PathList-LogFile.log")))
+
+                     f = Restart("Missing.pfl")
+                     Assert.False(f.Visible)
+                     Assert.Equal({"Missing.pfl" & lang.Lang(21)}, Messages)
+                 End Using
+             End Sub)
+    End Sub
+
 End Class

@@ -47,7 +47,9 @@ Public Class frmFindPathChanges
         If conGLObMakeReleaseVersion = False Then
             strDateFile = GetSetting("FindPathChanges", "Startup", "DateFile")
             If strDateFile = "" Then
-                strDateFile = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData, Environment.SpecialFolderOption.Create), "FindPathChanges.dat")
+                strDateFile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+                IO.Directory.CreateDirectory(strDateFile)
+                strDateFile = IO.Path.Combine(strDateFile, "FindPathChanges.dat")
                 intFile = FreeFile()
                 FileOpen(intFile, strDateFile, OpenMode.Output)
                 PrintLine(intFile, instTools.KraEc(Format(Today, "yyyy-MM-dd")))

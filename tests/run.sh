@@ -6,4 +6,4 @@ cd "$(dirname "$0")/.."
 dotnet build tests -nologo -v q
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 HOME="$(mktemp -d)" PATH="$PWD/stubs/bin:$PATH" MONO_IOMAP=all \
-    xvfb-run -a mono "$runner" tests/bin/Debug/net48/FindPathChanges.Tests.dll -parallel none -noshadow "$@"
+    timeout 1200 xvfb-run -a mono "$runner" tests/bin/Debug/net48/FindPathChanges.Tests.dll -parallel none -noshadow "$@"

@@ -16,7 +16,7 @@ Friend Module Harness
     Private closer As Windows.Forms.Timer
     Private answering As Boolean
 
-    ''' <summary>Texts of the message boxes shown since the last Reset.</summary>
+    ''' <summary>Texts of the message boxes shown since the last start.</summary>
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>What to do with each next modal dialog; without one, its first or accept button is pressed.</summary>
     Public ReadOnly Answers As New Queue(Of Action(Of Form))

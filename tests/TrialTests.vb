@@ -75,7 +75,7 @@ Public Class TrialTests
     Public Sub ABrokenDateFileBlocks()
         OnUi(Sub()
                  UseTemplateFolder()
-                 WithDateFile("no date", Sub(dateFile)
+                 WithDateFile(tools.KraEc("no date"), Sub(dateFile)
                                              Dim f As frmFindPathChanges = Restart()
                                              Assert.Equal({lang.Lang(66) & dateFile}, Messages)
                                              Assert.False(f.cmdStart.Enabled)

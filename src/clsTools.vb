@@ -91,9 +91,10 @@ Public Class clsTools
         FileOpen(intFileID, p_Filename, OpenMode.Output)
         PrintLine(intFileID, p_txtPaths)
         FileClose(intFileID)
+        StoreFile = (Err.Number = 0)
         On Error GoTo 0
 
-        StoreFile = True
+        If Not StoreFile Then Exit Function
 
         My.MySettings.Default.Item("reg_strPathCheckingFile") = FileGetName(p_Filename)
         p_txtPathCheckingFile = FileGetName(p_Filename)
@@ -260,8 +261,7 @@ Public Class clsTools
 
         While min <= max
             mid = (min + max) \ 2
-            If intNoOfDimensions = 1 Then
-            ElseIf UCase(target) = UCase(list(1, mid)) Then
+            If UCase(target) = UCase(list(1, mid)) Then
                 Return mid
             ElseIf UCase(target) < UCase(list(1, mid)) Then
                 max = mid - 1

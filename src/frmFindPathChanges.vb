@@ -309,6 +309,7 @@ Public Class frmFindPathChanges
         'Display filter when loading old compare configuration
         intFile = FreeFile()
         strFilterFile = Me.txtTemplatePath.Text & instTools.FileGetNameWithoutExtension(Me.txtPathCheckingFile.Text) & "-Filter.txt"
+        strTempDir = ""
         On Error Resume Next
         FileOpen(intFile, strFilterFile, OpenMode.Input)
         Input(intFile, strTempDir)
@@ -327,8 +328,10 @@ Public Class frmFindPathChanges
         strGLObFilterCompare = Me.txtFilter.Text
         strGLObChkCRCcompare = strTempDir
 
+        strTempDir = ""
         Input(intFile, strTempDir)
         Me.txtEmailAddr.Text = strTempDir
+        strTempDir = ""
         Input(intFile, strTempDir)
         Me.txtEmailSubject.Text = strTempDir
         strGLObtxtEmailAddrCompare = Me.txtEmailAddr.Text
@@ -340,6 +343,7 @@ Public Class frmFindPathChanges
         strCRCsFile = Me.txtTemplatePath.Text & instTools.FileGetNameWithoutExtension(Me.txtPathCheckingFile.Text) & "-CRCs.txt"
         intFile = FreeFile()
         Me.txtTemplCreated.Text = ""
+        strTempDir = ""
         On Error Resume Next
         FileOpen(intFile, strCRCsFile, OpenMode.Input)
         Input(intFile, strTempDir)
@@ -350,6 +354,7 @@ Public Class frmFindPathChanges
         Return True
 
 composite:
+        FileClose(intFile)
 
     End Function
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
@@ -525,6 +530,7 @@ composite:
 
                 'Leave the Loop if Cancel has been clicked
                 If bMOdCancel = True Then
+                    i = FindClose(hFile)
                     Exit Sub
                 End If
 
@@ -552,6 +558,7 @@ composite:
                                 End If
                             Next
                             If bTemp = False Then
+                                lngFilesize = 0
                                 On Error Resume Next
                                 ApbFile = New IO.FileInfo(lp)
                                 lngFilesize = ApbFile.Length
@@ -618,6 +625,7 @@ composite:
         Exit Sub
 
 SwMsg:
+        i = FindClose(hFile)
         MsgBox(instTranslation.Lang(59), vbOKOnly)
         bMOdCancel = True
 

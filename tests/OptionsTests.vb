@@ -63,7 +63,7 @@ Public Class OptionsTests
                                      Options.txtPort.Text = "587"
                                      Options.txtEMailSender.Text = "checker@example.com"
                                      Options.txtEMailDomain.Text = "example"
-                                     Options.txtEMailAccount.Text = "checker"
+                                     Options.txtEMailAccount.Text = "prüfer"
                                      Options.txtEMailPW.Text = "secret"
                                      Options.chkActivateEMail.Checked = True
                                      Options.chkSSL.Checked = True
@@ -74,7 +74,7 @@ Public Class OptionsTests
                                  End Sub)
                  f.cmdLanguage.PerformClick()
                  Dim account As String = Options.txtEMailAccount.Text
-                 Assert.Equal("checker", Crypto.Decrypt(account, "ENCRYPTION_KEY_PLACEHOLDER"))
+                 Assert.Equal("prüfer", Crypto.Decrypt(account, "ENCRYPTION_KEY_PLACEHOLDER"))
                  f.cmdExit.PerformClick()
 
                  Restart()
@@ -85,6 +85,22 @@ Public Class OptionsTests
                              Options.chkSendEMailAlways.Checked AndAlso Options.chkHideResWind.Checked)
                  Assert.False(Options.txtEMailAccount.Enabled OrElse Options.txtEMailPW.Enabled)
              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EncryptionHoldsItsKeyOnEachThread()
+        Dim failures As Integer = 0
+        Dim workers As Threading.Thread() = Enumerable.Range(1, 4).Select(
+            Function(n) New Threading.Thread(Sub()
+                                                 For i As Integer = 1 To 2000
+                                                     If Crypto.Decrypt(Crypto.Encrypt("text " & i, "key" & n), "key" & n) <> "text " & i Then
+                                                         Threading.Interlocked.Increment(failures)
+                                                     End If
+                                                 Next
+                                             End Sub)).ToArray()
+        Array.ForEach(workers, Sub(w) w.Start())
+        Array.ForEach(workers, Sub(w) w.Join())
+        Assert.Equal(0, failures)
     End Sub
 
     <Fact>

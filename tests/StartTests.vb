@@ -65,6 +65,17 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TheSearchEndsWithOneDimension()
+        Dim list(2, 3) As String
+        list(1, 1) = "a" : list(1, 2) = "b" : list(1, 3) = "c"
+        Dim found As Integer = -1
+        Dim search As New Threading.Thread(Sub() found = New clsTools().ImaBinarySearchINT(list, "C", 1, 3, 1)) With {.IsBackground = True}
+        search.Start()
+        Assert.True(search.Join(5000))
+        Assert.Equal(3, found)
+    End Sub
+
+    <Fact>
     Public Sub WithoutCrcOnlyTheSizeCounts()
         OnUi(Sub()
                  UseTemplateFolder()

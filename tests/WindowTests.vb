@@ -39,6 +39,10 @@ Public Class WindowTests
                  Answers.Enqueue(ChooseFile("Mine.pfl"))
                  f.cmdLoad.PerformClick()
                  AssertPathCheckingFileShown(f)
+
+                 Directory.CreateDirectory(Path.Combine(folder, "Dir.pfl"))
+                 Assert.False(New clsTools().StoreFile(Path.Combine(folder, "Dir.pfl"), f.txtPathes.Text, f.txtTemplatePath.Text, f.txtFilter.Text, f.chkCRC.CheckState, f.txtPathCheckingFile.Text, f.txtTemplCreated.Text))
+                 Assert.Equal("Mine.pfl", f.txtPathCheckingFile.Text)
              End Sub)
     End Sub
 

@@ -288,7 +288,7 @@ Public Class frmFindPathChanges
         strTempDir = ""
 
         intFile = FreeFile()
-        On Error GoTo composite
+        On Error GoTo LoadFailed
         FileOpen(intFile, strChoose, OpenMode.Input)
         Do Until EOF(intFile)
             Input(intFile, strTempDir)
@@ -353,7 +353,7 @@ Public Class frmFindPathChanges
 
         Return True
 
-composite:
+LoadFailed:
         FileClose(intFile)
 
     End Function
@@ -513,7 +513,7 @@ composite:
         Dim bTemp As Boolean
         Dim strPath As String
         Dim lngFilesize As Long
-        Dim ApbFile As System.IO.FileInfo
+        Dim objFileInfo As System.IO.FileInfo
 
         WFD.dwFileAttributes = 0
         strPath = p_strStartPath
@@ -560,8 +560,8 @@ composite:
                             If bTemp = False Then
                                 lngFilesize = 0
                                 On Error Resume Next
-                                ApbFile = New IO.FileInfo(lp)
-                                lngFilesize = ApbFile.Length
+                                objFileInfo = New IO.FileInfo(lp)
+                                lngFilesize = objFileInfo.Length
                                 On Error GoTo 0
                                 Application.DoEvents()
                                 If chkCRC.CheckState And lngFilesize < 50000000 Then
@@ -948,14 +948,14 @@ RunEnd:
         End If
 
         Try
-            Dim strvMail As New System.Net.NetworkCredential(strMyUsername, strMyPassword, frmLanguage.txtEMailDomain.Text)
+            Dim objCredential As New System.Net.NetworkCredential(strMyUsername, strMyPassword, frmLanguage.txtEMailDomain.Text)
             strMySubject = txtEmailSubject.Text
             strMyFrom = frmLanguage.txtEMailSender.Text
             strMyBody = p_strReport
             Dim mMailMsg As New MailMessage(strMyFrom, p_strEMailAddr, strMySubject, strMyBody)
             Dim mSmtpObj As New SmtpClient(frmLanguage.txtEMailServer.Text)
             mSmtpObj.UseDefaultCredentials = False
-            mSmtpObj.Credentials = strvMail
+            mSmtpObj.Credentials = objCredential
             mSmtpObj.Port = CInt(frmLanguage.txtPort.Text)
             mSmtpObj.Timeout = 7000
             mSmtpObj.EnableSsl = frmLanguage.chkSSL.Checked

@@ -212,7 +212,7 @@ Public Class frmLanguage
         My.Settings.Save()
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles chkHideResWind.CheckedChanged
+    Private Sub chkHideResWind_CheckedChanged(sender As Object, e As EventArgs) Handles chkHideResWind.CheckedChanged
 
     End Sub
 End Class

@@ -31,11 +31,11 @@ Module modGlobalData
         Dim dwReserved0 As System.Int32
         Dim dwReserved1 As System.Int32
         ''' <summary>
-        ''' SizeConst fixes the buffer at MAX_PATH2 chars so the marshalled struct has the native
+        ''' SizeConst fixes the buffer at MAX_PATH chars so the marshalled struct has the native
         ''' size; a found name is null-terminated inside it, so trim at the first null before use.
         ''' </summary>
-        <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=MAX_PATH2), _
-        VBFixedString(MAX_PATH2)> _
+        <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=MAX_PATH), _
+        VBFixedString(MAX_PATH)> _
         Dim cFileName() As Char
         ''' <summary>
         ''' Holds the short 8.3 form of the name; the native layout needs exactly 14 chars here.
@@ -77,7 +77,7 @@ Module modGlobalData
     ''' Used as SizeConst above, so changing it changes the marshalled struct size and breaks the
     ''' find calls.
     ''' </summary>
-    Public Const MAX_PATH2 As Int32 = 260
+    Public Const MAX_PATH As Int32 = 260
 
 
     ''' <summary>

@@ -276,10 +276,9 @@ Public Class clsTools
     Public Sub OpenFileInNotepad(ByRef p_Filename As String)
         'Open file in Notepad.
         Dim strSTART_NOTEPAD As String
-        Dim lngRet As Integer
         strSTART_NOTEPAD = "Notepad " & Chr(34) & p_Filename & Chr(34)
         On Error GoTo file_not_found
-        lngRet = Shell(strSTART_NOTEPAD, AppWinStyle.NormalFocus)
+        Shell(strSTART_NOTEPAD, AppWinStyle.NormalFocus)
         Exit Sub
 file_not_found:
         MsgBox(instTranslation.Lang(45))

@@ -506,7 +506,6 @@ LoadFailed:
         Dim hFile As Integer
         Dim strFileName As String
         Dim strDirName As String
-        Dim i As Integer
         Dim j As Integer
         Dim lp As String
         Dim strCRC As String
@@ -530,7 +529,7 @@ LoadFailed:
 
                 'Leave the Loop if Cancel has been clicked
                 If bMOdCancel = True Then
-                    i = FindClose(hFile)
+                    FindClose(hFile)
                     Exit Sub
                 End If
 
@@ -620,12 +619,12 @@ LoadFailed:
                 End If
             Loop While FindNextFile(hFile, WFD)
         End If
-        i = FindClose(hFile)
+        FindClose(hFile)
 
         Exit Sub
 
 SwMsg:
-        i = FindClose(hFile)
+        FindClose(hFile)
         MsgBox(instTranslation.Lang(59), vbOKOnly)
         bMOdCancel = True
 

@@ -37,7 +37,7 @@ Partial Class frmLanguage
         Me.chkEncrypted = New System.Windows.Forms.CheckBox()
         Me.chkActivateEMail = New System.Windows.Forms.CheckBox()
         Me.cmdDeletePW = New System.Windows.Forms.Button()
-        Me.chkSendTestEMail = New System.Windows.Forms.Button()
+        Me.cmdSendTestEMail = New System.Windows.Forms.Button()
         Me.lblEMailServer = New System.Windows.Forms.Label()
         Me.txtEMailServer = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
@@ -215,14 +215,14 @@ Partial Class frmLanguage
         Me.cmdDeletePW.Text = "Delete Password and E-Mail Settings"
         Me.cmdDeletePW.UseVisualStyleBackColor = True
         '
-        'chkSendTestEMail
+        'cmdSendTestEMail
         '
-        Me.chkSendTestEMail.Location = New System.Drawing.Point(181, 109)
-        Me.chkSendTestEMail.Name = "chkSendTestEMail"
-        Me.chkSendTestEMail.Size = New System.Drawing.Size(111, 22)
-        Me.chkSendTestEMail.TabIndex = 14
-        Me.chkSendTestEMail.Text = "Test-E-Mail senden"
-        Me.chkSendTestEMail.UseVisualStyleBackColor = True
+        Me.cmdSendTestEMail.Location = New System.Drawing.Point(181, 109)
+        Me.cmdSendTestEMail.Name = "cmdSendTestEMail"
+        Me.cmdSendTestEMail.Size = New System.Drawing.Size(111, 22)
+        Me.cmdSendTestEMail.TabIndex = 14
+        Me.cmdSendTestEMail.Text = "Test-E-Mail senden"
+        Me.cmdSendTestEMail.UseVisualStyleBackColor = True
         '
         'lblEMailServer
         '
@@ -344,7 +344,7 @@ Partial Class frmLanguage
         Me.Controls.Add(Me.txtEMailSender)
         Me.Controls.Add(Me.chkSSL)
         Me.Controls.Add(Me.txtPort)
-        Me.Controls.Add(Me.chkSendTestEMail)
+        Me.Controls.Add(Me.cmdSendTestEMail)
         Me.Controls.Add(Me.cmdDeletePW)
         Me.Controls.Add(Me.chkActivateEMail)
         Me.Controls.Add(Me.chkEncrypted)
@@ -385,7 +385,7 @@ Partial Class frmLanguage
     Friend WithEvents chkEncrypted As System.Windows.Forms.CheckBox
     Friend WithEvents chkActivateEMail As System.Windows.Forms.CheckBox
     Friend WithEvents cmdDeletePW As System.Windows.Forms.Button
-    Friend WithEvents chkSendTestEMail As System.Windows.Forms.Button
+    Friend WithEvents cmdSendTestEMail As System.Windows.Forms.Button
     Friend WithEvents lblEMailServer As System.Windows.Forms.Label
     Friend WithEvents txtEMailServer As System.Windows.Forms.TextBox
     Friend WithEvents Label4 As System.Windows.Forms.Label

@@ -26,7 +26,7 @@ Public Class frmLanguage
         chkEncrypted.Text = instTranslation.Lang(87)
         cmdDeletePW.Text = instTranslation.Lang(88)
         chkActivateEMail.Text = instTranslation.Lang(90)
-        chkSendTestEMail.Text = instTranslation.Lang(99)
+        cmdSendTestEMail.Text = instTranslation.Lang(99)
         chkSendEMailAlways.Text = instTranslation.Lang(102)
         chkThumbs.Text = instTranslation.Lang(106)
         chkHideResWind.Text = instTranslation.Lang(107)
@@ -125,7 +125,7 @@ Public Class frmLanguage
     End Sub
 
 
-    Private Sub chkSendTestEMail_Click(sender As Object, e As EventArgs) Handles chkSendTestEMail.Click
+    Private Sub cmdSendTestEMail_Click(sender As Object, e As EventArgs) Handles cmdSendTestEMail.Click
 
         Dim strActUser As String
         Dim i As Integer

@@ -131,7 +131,7 @@ Public Class OptionsTests
                      f.txtEmailAddr.Text = "one@example.com;;two@example.com"
                      Answers.Enqueue(Sub(d)
                                          TypeMailSettings(server)
-                                         Options.chkSendTestEMail.PerformClick()
+                                         Options.cmdSendTestEMail.PerformClick()
                                          Options.cmdOK.PerformClick()
                                      End Sub)
                      f.cmdLanguage.PerformClick()

@@ -690,7 +690,7 @@ SwMsg:
         If bMOdCommandLineExisting = False Then
             AskForSaving(Me.txtPathes.Text <> strGLObTxtPathesCompare, 72, 22)
             AskForSaving(Me.txtFilter.Text <> strGLObFilterCompare, 73, 55)
-            AskForSaving(CStr(CInt(Me.chkCRC.CheckState)) <> strGLObChkCRCcompare, 74, 71)
+            AskForSaving(CStr(Me.chkCRC.CheckState) <> strGLObChkCRCcompare, 74, 71)
             AskForSaving(Me.txtEmailAddr.Text <> strGLObtxtEmailAddrCompare, 82, 80)
             AskForSaving(Me.txtEmailSubject.Text <> strGLObtxtEmailSubjectCompare, 83, 81)
         End If
